@@ -101,6 +101,7 @@ Public Class Config
         If (My.Settings.SavePath.Length = 0) Then
             ' An empty path falls back to the program folder with a trailing backslash.
             My.Settings.SavePath = Application.StartupPath & "\"
+            SavePathBox.DataBindings("Text").ReadValue()
         End If
         ' Makes the group's enabled state match the checkbox when the dialog opens.
         ExportCheck_CheckedChanged(sender, e)
@@ -126,5 +127,15 @@ Public Class Config
         End Try
         ' Reached on success and failure alike, since every exception is caught above.
         Cursor = Cursors.Default
+    End Sub
+
+    Private Sub BrowseButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
+        Using FolderDialog As FolderBrowserDialog = New FolderBrowserDialog()
+            ' Starts at the current save location, which Config_Load writes with a trailing backslash.
+            FolderDialog.SelectedPath = SavePathBox.Text.TrimEnd("\"c)
+            If FolderDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                SavePathBox.Text = FolderDialog.SelectedPath & "\"
+            End If
+        End Using
     End Sub
 End Class

@@ -55,7 +55,11 @@ Public Class Config
         ' No external DTDs or entities are fetched while loading.
         myXMLDocument.XmlResolver = Nothing
         ' Load needs well-formed XML. A page that does not parse as XML throws here.
-        myXMLDocument.Load(ReceiveStream)
+        Try
+            myXMLDocument.Load(ReceiveStream)
+        Finally
+            myWebResponse.Close()
+        End Try
 
         ' Any missing node along this fixed index path throws. FetchButton_Click catches it and
         ' reports a failed fetch.

@@ -68,6 +68,22 @@ Public Class FetchTests
                                               End Sub)
         Assert.Equal(failed, Fetch(otherPage.Prefixes.Single() & "trends/hottrends"))
         otherPage.Stop()
+        ' Two pages that don't parse, then a good one: each failed fetch must let go of its connection.
+        Dim termsFile As String = Path.GetTempFileName()
+        File.WriteAllLines(termsFile, {"weather"})
+        Dim notXml As HttpListener = Start(Sub(listener)
+                                               For i As Integer = 1 To 2
+                                                   Dim context As HttpListenerContext = listener.GetContext()
+                                                   Dim body As Byte() = Encoding.UTF8.GetBytes("<html><body><br></body></html>")
+                                                   context.Response.OutputStream.Write(body, 0, body.Length)
+                                                   context.Response.Close()
+                                               Next
+                                               HotTrendsServer.Serve(listener, termsFile)
+                                           End Sub)
+        Assert.Equal(failed, Fetch(notXml.Prefixes.Single() & "trends/hottrends"))
+        Assert.Equal(failed, Fetch(notXml.Prefixes.Single() & "trends/hottrends"))
+        Assert.Equal({"Success"}, Fetch(notXml.Prefixes.Single() & "trends/hottrends"))
+        notXml.Stop()
     End Sub
 
     <Fact>

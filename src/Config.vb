@@ -19,7 +19,7 @@ Public Class Config
                 End While
             End Using
         Catch ex As Exception
-            Console.WriteLine(ex.Message.ToString)
+            MsgBox(ex.Message.ToString)
         End Try
     End Sub
 

@@ -93,7 +93,7 @@ Public Class FetchTests
                           "<item><title>weather</title></item><item><title>R&amp;D <b>news</b></title></item></channel></rss>")
         Using dialog As New Config()
             Assert.Equal({"weather", "R&amp;D <b>news</b>"}, Boxes(Sub() dialog.GetFeed(feed, "/rss/channel/item/title")))
-            Assert.Empty(Boxes(Sub() dialog.GetFeed(feed & ".missing", "/rss/channel/item/title")))
+            Assert.StartsWith("Could not find file", Assert.Single(Boxes(Sub() dialog.GetFeed(feed & ".missing", "/rss/channel/item/title"))))
         End Using
     End Sub
 

@@ -32,6 +32,14 @@ Public Class FetchTests
         End Using
     End Function
 
+    ' Answers the next request on listener with page.
+    Private Sub Reply(ByVal listener As HttpListener, ByVal page As String)
+        Dim context As HttpListenerContext = listener.GetContext()
+        Dim body As Byte() = Encoding.UTF8.GetBytes(page)
+        context.Response.OutputStream.Write(body, 0, body.Length)
+        context.Response.Close()
+    End Sub
+
     Private Function ServeTerms(ByVal ParamArray terms As String()) As HttpListener
         Dim termsFile As String = Path.GetTempFileName()
         File.WriteAllLines(termsFile, terms)
@@ -60,12 +68,7 @@ Public Class FetchTests
         Dim noTerms As HttpListener = ServeTerms()
         Assert.Equal(failed, Fetch(noTerms.Prefixes.Single() & "trends/hottrends"))
         noTerms.Stop()
-        Dim otherPage As HttpListener = Start(Sub(listener)
-                                                  Dim context As HttpListenerContext = listener.GetContext()
-                                                  Dim body As Byte() = Encoding.UTF8.GetBytes("<html><body><div id=""guide""><p/></div></body></html>")
-                                                  context.Response.OutputStream.Write(body, 0, body.Length)
-                                                  context.Response.Close()
-                                              End Sub)
+        Dim otherPage As HttpListener = Start(Sub(listener) Reply(listener, "<html><body><div id=""guide""><p/></div></body></html>"))
         Assert.Equal(failed, Fetch(otherPage.Prefixes.Single() & "trends/hottrends"))
         otherPage.Stop()
         ' Two pages that don't parse, then a good one: each failed fetch must let go of its connection.
@@ -73,10 +76,7 @@ Public Class FetchTests
         File.WriteAllLines(termsFile, {"weather"})
         Dim notXml As HttpListener = Start(Sub(listener)
                                                For i As Integer = 1 To 2
-                                                   Dim context As HttpListenerContext = listener.GetContext()
-                                                   Dim body As Byte() = Encoding.UTF8.GetBytes("<html><body><br></body></html>")
-                                                   context.Response.OutputStream.Write(body, 0, body.Length)
-                                                   context.Response.Close()
+                                                   Reply(listener, "<html><body><br></body></html>")
                                                Next
                                                HotTrendsServer.Serve(listener, termsFile)
                                            End Sub)

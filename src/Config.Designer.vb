@@ -25,9 +25,9 @@ Partial Class Config
         Me.ButtonPanel = New System.Windows.Forms.TableLayoutPanel
         Me.OkButton = New System.Windows.Forms.Button
         Me.CancelButton = New System.Windows.Forms.Button
-        Me.SourceLink = New System.Windows.Forms.LinkLabel
-        Me.TitleLabel = New System.Windows.Forms.Label
-        Me.HintLabel = New System.Windows.Forms.Label
+        Me.HelpLink = New System.Windows.Forms.LinkLabel
+        Me.GoogleUrlLabel = New System.Windows.Forms.Label
+        Me.SavePathLabel = New System.Windows.Forms.Label
         Me.FetchButton = New System.Windows.Forms.Button
         Me.BrowseButton = New System.Windows.Forms.Button
         Me.IntervalLabel = New System.Windows.Forms.Label
@@ -77,37 +77,37 @@ Partial Class Config
         Me.CancelButton.TabIndex = 1
         Me.CancelButton.Text = "取消"
         '
-        'SourceLink
+        'HelpLink
         '
-        Me.SourceLink.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.SourceLink.AutoSize = True
-        Me.SourceLink.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.SourceLink.Font = New System.Drawing.Font("新細明體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.SourceLink.LinkColor = System.Drawing.SystemColors.Highlight
-        Me.SourceLink.Location = New System.Drawing.Point(12, 161)
-        Me.SourceLink.Name = "SourceLink"
-        Me.SourceLink.Size = New System.Drawing.Size(43, 15)
-        Me.SourceLink.TabIndex = 6
-        Me.SourceLink.TabStop = True
-        Me.SourceLink.Text = "Help..."
+        Me.HelpLink.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.HelpLink.AutoSize = True
+        Me.HelpLink.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.HelpLink.Font = New System.Drawing.Font("新細明體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.HelpLink.LinkColor = System.Drawing.SystemColors.Highlight
+        Me.HelpLink.Location = New System.Drawing.Point(12, 161)
+        Me.HelpLink.Name = "HelpLink"
+        Me.HelpLink.Size = New System.Drawing.Size(43, 15)
+        Me.HelpLink.TabIndex = 6
+        Me.HelpLink.TabStop = True
+        Me.HelpLink.Text = "Help..."
         '
-        'TitleLabel
+        'GoogleUrlLabel
         '
-        Me.TitleLabel.AutoSize = True
-        Me.TitleLabel.Location = New System.Drawing.Point(12, 9)
-        Me.TitleLabel.Name = "TitleLabel"
-        Me.TitleLabel.Size = New System.Drawing.Size(66, 13)
-        Me.TitleLabel.TabIndex = 7
-        Me.TitleLabel.Text = "Google URL:"
+        Me.GoogleUrlLabel.AutoSize = True
+        Me.GoogleUrlLabel.Location = New System.Drawing.Point(12, 9)
+        Me.GoogleUrlLabel.Name = "GoogleUrlLabel"
+        Me.GoogleUrlLabel.Size = New System.Drawing.Size(66, 13)
+        Me.GoogleUrlLabel.TabIndex = 7
+        Me.GoogleUrlLabel.Text = "Google URL:"
         '
-        'HintLabel
+        'SavePathLabel
         '
-        Me.HintLabel.AutoSize = True
-        Me.HintLabel.Location = New System.Drawing.Point(4, 27)
-        Me.HintLabel.Name = "HintLabel"
-        Me.HintLabel.Size = New System.Drawing.Size(53, 13)
-        Me.HintLabel.TabIndex = 8
-        Me.HintLabel.Text = "Location:"
+        Me.SavePathLabel.AutoSize = True
+        Me.SavePathLabel.Location = New System.Drawing.Point(4, 27)
+        Me.SavePathLabel.Name = "SavePathLabel"
+        Me.SavePathLabel.Size = New System.Drawing.Size(53, 13)
+        Me.SavePathLabel.TabIndex = 8
+        Me.SavePathLabel.Text = "Location:"
         '
         'FetchButton
         '
@@ -152,7 +152,7 @@ Partial Class Config
         Me.OptionsGroup.Controls.Add(Me.PrefixBox)
         Me.OptionsGroup.Controls.Add(Me.PrefixLabel)
         Me.OptionsGroup.Controls.Add(Me.IntervalBox)
-        Me.OptionsGroup.Controls.Add(Me.HintLabel)
+        Me.OptionsGroup.Controls.Add(Me.SavePathLabel)
         Me.OptionsGroup.Controls.Add(Me.IntervalLabel)
         Me.OptionsGroup.Controls.Add(Me.BrowseButton)
         Me.OptionsGroup.Controls.Add(Me.SavePathBox)
@@ -236,8 +236,8 @@ Partial Class Config
         Me.Controls.Add(Me.OptionsGroup)
         Me.Controls.Add(Me.FetchButton)
         Me.Controls.Add(Me.GoogleUrlBox)
-        Me.Controls.Add(Me.TitleLabel)
-        Me.Controls.Add(Me.SourceLink)
+        Me.Controls.Add(Me.GoogleUrlLabel)
+        Me.Controls.Add(Me.HelpLink)
         Me.Controls.Add(Me.ButtonPanel)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
@@ -256,9 +256,9 @@ Partial Class Config
     Friend WithEvents ButtonPanel As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents OkButton As System.Windows.Forms.Button
     Friend Shadows WithEvents CancelButton As System.Windows.Forms.Button
-    Friend WithEvents SourceLink As System.Windows.Forms.LinkLabel
-    Friend WithEvents TitleLabel As System.Windows.Forms.Label
-    Friend WithEvents HintLabel As System.Windows.Forms.Label
+    Friend WithEvents HelpLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents GoogleUrlLabel As System.Windows.Forms.Label
+    Friend WithEvents SavePathLabel As System.Windows.Forms.Label
     Friend WithEvents GoogleUrlBox As System.Windows.Forms.TextBox
     Friend WithEvents FetchButton As System.Windows.Forms.Button
     Friend WithEvents SavePathBox As System.Windows.Forms.TextBox

@@ -97,7 +97,7 @@ Public Class Config
         End If
     End Sub
 
-    Private Sub SourceLink_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles SourceLink.LinkClicked
+    Private Sub HelpLink_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles HelpLink.LinkClicked
         ShellLauncher.OpenHelp()
     End Sub
 

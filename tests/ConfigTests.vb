@@ -81,7 +81,7 @@ Public Class ConfigTests
         Using dialog As New Config()
             dialog.Show()
             Dim onLinkClicked As MethodInfo = GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance)
-            onLinkClicked.Invoke(dialog.SourceLink, {New LinkLabelLinkClickedEventArgs(dialog.SourceLink.Links(0))})
+            onLinkClicked.Invoke(dialog.HelpLink, {New LinkLabelLinkClickedEventArgs(dialog.HelpLink.Links(0))})
             For wait As Integer = 1 To 50
                 If File.ReadAllText(log).Length > 0 Then Exit For
                 Threading.Thread.Sleep(100)

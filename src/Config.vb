@@ -19,7 +19,7 @@ Public Class Config
                 End While
             End Using
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
